@@ -1,0 +1,52 @@
+' The module's jobs, run as the program runs them: through pdci11v_mod and the default Form1.
+Public Class ModuleTests
+    ' 68 records, 00 to 43, as CollectData writes them, with a different value in every field.
+    Private ReadOnly settings As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.avr"))
+
+    Private Function Lines(ByVal text As String) As String()
+        Return text.Split({vbCrLf}, StringSplitOptions.None)
+    End Function
+
+    <Fact>
+    Public Sub ScreenShowsAndCollectsEveryRecord()
+        avrDataString = settings
+        ShowDataString()
+        CollectData()
+
+        Assert.Equal(0, dataError)
+        Assert.Equal(Lines(settings).Skip(5), Lines(avrDataString).Skip(5))
+    End Sub
+
+    <Fact>
+    Public Sub ImageTurnsIntoTextAndBack()
+        ConvertAvrStringToEepData(settings)
+        Assert.Equal(550UI, dataArraySize)
+        Assert.Equal({5, 12, &H7D, 0, 120}, dataArray.Take(5).Select(Function(b) CInt(b)))
+        Assert.Equal(&HFB, CInt(dataArray(393)))
+        Dim image As Byte() = dataArray.Take(550).ToArray()
+
+        AvrDataVer = "0512"
+        Dim dump As String = String.Concat(image.Skip(2).Select(Function(b) b.ToString("X2")))
+        ConvertAvrStringToEepData(ConvertAvrEepDataToString(dump))
+
+        Assert.Equal(image, dataArray.Take(550))
+    End Sub
+
+    <Fact>
+    Public Sub MissingRecordOrValueSetsDataError()
+        Dim withoutRecord As String = settings.Replace("06: 12000 <rev limit>" & vbCrLf, "")
+        Dim tagInLabel As String = withoutRecord.Replace("<delay comp>", "<delay comp 06: 12000>")
+        Dim shortLine As String = settings.Replace(" 16.3 <ign angle #1", " <ign angle #1")
+
+        For Each broken In {withoutRecord, tagInLabel, shortLine}
+            dataError = 0
+            Record.Exception(Sub() ConvertAvrStringToEepData(broken))
+            Assert.Equal(1, dataError)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ShortDumpThrows()
+        Assert.Throws(Of ArgumentOutOfRangeException)(Function() ConvertAvrEepDataToString(New String("0"c, 1094)))
+    End Sub
+End Class
