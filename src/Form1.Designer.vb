@@ -195,6 +195,14 @@ Partial Class Form1
                PowerJet1Range3Onoff1, PowerJet1Range3Onoff2, PowerJet1Range3Onoff3, PowerJet1Range3Onoff4,
                PowerJet1Range3Onoff5, PowerJet1Range3Onoff6)
         Controls.Add(rows)
+        Dim fileMenu As New ToolStripMenuItem("File")
+        fileMenu.DropDownItems.Add("Open...", Nothing, Sub() AskFile(New OpenFileDialog, SettingsFiles, AddressOf OpenSettings))
+        fileMenu.DropDownItems.Add("Save...", Nothing, Sub() AskFile(New SaveFileDialog, SettingsFiles, AddressOf SaveSettings))
+        fileMenu.DropDownItems.Add("Read EEPROM image...", Nothing, Sub() AskFile(New OpenFileDialog, ImageFiles, AddressOf ReadImage))
+        fileMenu.DropDownItems.Add("Write EEPROM image...", Nothing, Sub() AskFile(New SaveFileDialog, ImageFiles, AddressOf WriteImage))
+        Dim menu As New MenuStrip
+        menu.Items.Add(fileMenu)
+        Controls.Add(menu)
     End Sub
 
     ''' <summary>

@@ -1,7 +1,15 @@
 ' The module's jobs, run as the program runs them: through pdci11v_mod and the default Form1.
 Public Class ModuleTests
     ' 68 records, 00 to 43, as CollectData writes them, with a different value in every field.
-    Private ReadOnly settings As String = File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.avr"))
+    Private ReadOnly sample As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.avr")
+    Private ReadOnly settings As String = File.ReadAllText(sample)
+
+    ' The default instance that the module reads and writes: My.Forms keeps one for each thread.
+    Private ReadOnly Property form As Global.DalveLin.Form1
+        Get
+            Return Global.DalveLin.My.MyProject.Forms.Form1
+        End Get
+    End Property
 
     Private Function Lines(ByVal text As String) As String()
         Return text.Split({vbCrLf}, StringSplitOptions.None)
@@ -48,5 +56,35 @@ Public Class ModuleTests
     <Fact>
     Public Sub ShortDumpThrows()
         Assert.Throws(Of ArgumentOutOfRangeException)(Function() ConvertAvrEepDataToString(New String("0"c, 1094)))
+    End Sub
+
+    <Fact>
+    Public Sub SavedSettingsOpenAgain()
+        Dim saved As String = Path.GetTempFileName()
+        form.OpenSettings(sample)
+        Assert.Equal(12000D, form.RevLimit.Value)
+        form.RevLimit.Value = 12100
+        form.SaveSettings(saved)
+        form.RevLimit.Value = 100
+        form.OpenSettings(saved)
+        CollectData()
+
+        Assert.Contains("06: 12100 <rev limit>", avrDataString)
+        Assert.Equal(File.ReadAllText(saved), avrDataString)
+    End Sub
+
+    <Fact>
+    Public Sub WrittenImageReadsBackTheSame()
+        Dim first As String = Path.GetTempFileName(), second As String = Path.GetTempFileName()
+        form.OpenSettings(sample)
+        form.RevLimit.Value = 12100
+        form.WriteImage(first)
+        form.OpenSettings(sample)
+        form.ReadImage(first)
+        Assert.Equal(12100D, form.RevLimit.Value)
+        form.WriteImage(second)
+
+        Assert.Equal(550, File.ReadAllBytes(first).Length)
+        Assert.Equal(File.ReadAllBytes(first), File.ReadAllBytes(second))
     End Sub
 End Class
