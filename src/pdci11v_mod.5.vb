@@ -412,7 +412,7 @@ Partial Module pdci11v_mod
         Next
 
         ' 45.
-        dataArray(420) = &H0S
+        dataArray(424) = &H0S
         ' 46.
         For i = 0 To 6
             dataArray(417 + i) = &H64S

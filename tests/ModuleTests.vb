@@ -27,10 +27,13 @@ Public Class ModuleTests
 
     <Fact>
     Public Sub ImageTurnsIntoTextAndBack()
+        dataArray(424) = &HFF
         ConvertAvrStringToEepData(settings)
         Assert.Equal(550UI, dataArraySize)
         Assert.Equal({5, 12, &H7D, 0, 120}, dataArray.Take(5).Select(Function(b) CInt(b)))
         Assert.Equal(&HFB, CInt(dataArray(393)))
+        ' Blocks 45 and 46: seven bytes of 100 at 417-423, then a zero at 424.
+        Assert.Equal({100, 100, 100, 100, 100, 100, 100, 0}, dataArray.Skip(417).Take(8).Select(Function(b) CInt(b)))
         Dim image As Byte() = dataArray.Take(550).ToArray()
 
         AvrDataVer = "0512"
