@@ -8,7 +8,7 @@ Partial Module pdci11v_mod
     ''' </summary>
     Public Sub ConvertAvrStringToEepData(ByRef dataString As String)
 
-        Dim MaxPmin As Integer
+        Dim FieldValue As Integer
         Dim AddrStart As UInt32
         Dim DataLen As UInt32
         Dim i As Byte
@@ -26,12 +26,12 @@ Partial Module pdci11v_mod
         ' The value is scaled by ten and rounded to the nearest whole number when assigned to an
         ' Integer, with ties going to the even neighbour. For example, 12.34 gives 123 and 12.25
         ' gives 122. CDbl reads the text with the current culture's decimal separator.
-        MaxPmin = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
-        dataArray(2) = CByte(MaxPmin And &HFFS)
+        FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
+        dataArray(2) = CByte(FieldValue And &HFFS)
         ' Stored low byte first. For example, 300.0 becomes 3000 (&H0BB8), so byte 2 gets &HB8 and
         ' byte 3 gets &H0B. Bits above 15 are dropped, so only results from 0 to 65535 survive
         ' intact.
-        dataArray(3) = CByte((MaxPmin And &HFF00) >> 8)
+        dataArray(3) = CByte((FieldValue And &HFF00) >> 8)
 
         ' Макс. время охлаждения
         AddrStart = GetDataPosition(dataString, "06:", 0)
@@ -72,22 +72,22 @@ Partial Module pdci11v_mod
             ' each one. The 16-bit results fill bytes 32–55, two bytes per entry.
             AddrStart = GetDataPosition(dataString, "0a:", i)
             DataLen = GetDataLength(dataString, AddrStart)
-            MaxPmin = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
+            FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
             ' Every 12-word block is 24 bytes long, which is why the block bases step through 8,
             ' 32, 56, 80 and so on up to 200, ending at 223.
-            dataArray(32 + (2 * i)) = MaxPmin And &HFFS
-            dataArray(33 + (2 * i)) = (MaxPmin And &HFF00) >> 8
+            dataArray(32 + (2 * i)) = FieldValue And &HFFS
+            dataArray(33 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
         ' 3. Фактические значения i:
         For i = 0 To 11
             AddrStart = GetDataPosition(dataString, "0b:", i)
             DataLen = GetDataLength(dataString, AddrStart)
-            MaxPmin = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
+            FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
-            dataArray(56 + (2 * i)) = MaxPmin And &HFFS
-            dataArray(57 + (2 * i)) = (MaxPmin And &HFF00) >> 8
+            dataArray(56 + (2 * i)) = FieldValue And &HFFS
+            dataArray(57 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
         ' 4. Фактические значения g:
@@ -100,20 +100,20 @@ Partial Module pdci11v_mod
         For i = 0 To 11
             AddrStart = GetDataPosition(dataString, "0c:", i)
             DataLen = GetDataLength(dataString, AddrStart)
-            MaxPmin = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
+            FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
-            dataArray(104 + (2 * i)) = MaxPmin And &HFFS
-            dataArray(105 + (2 * i)) = (MaxPmin And &HFF00) >> 8
+            dataArray(104 + (2 * i)) = FieldValue And &HFFS
+            dataArray(105 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
         ' 6. Фактические значения k:
         For i = 0 To 11
             AddrStart = GetDataPosition(dataString, "0d:", i)
             DataLen = GetDataLength(dataString, AddrStart)
-            MaxPmin = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
+            FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
-            dataArray(128 + (2 * i)) = MaxPmin And &HFFS
-            dataArray(129 + (2 * i)) = (MaxPmin And &HFF00) >> 8
+            dataArray(128 + (2 * i)) = FieldValue And &HFFS
+            dataArray(129 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
         ' 7. Фактические значения l:
@@ -126,20 +126,20 @@ Partial Module pdci11v_mod
         For i = 0 To 11
             AddrStart = GetDataPosition(dataString, "0e:", i)
             DataLen = GetDataLength(dataString, AddrStart)
-            MaxPmin = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
+            FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
-            dataArray(176 + (2 * i)) = MaxPmin And &HFFS
-            dataArray(177 + (2 * i)) = (MaxPmin And &HFF00) >> 8
+            dataArray(176 + (2 * i)) = FieldValue And &HFFS
+            dataArray(177 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
         ' 9. Sensor post-high
         For i = 0 To 11
             AddrStart = GetDataPosition(dataString, "0f:", i)
             DataLen = GetDataLength(dataString, AddrStart)
-            MaxPmin = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
+            FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
-            dataArray(200 + (2 * i)) = MaxPmin And &HFFS
-            dataArray(201 + (2 * i)) = (MaxPmin And &HFF00) >> 8
+            dataArray(200 + (2 * i)) = FieldValue And &HFFS
+            dataArray(201 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
         ' 10. Time Deltas
@@ -231,18 +231,18 @@ Partial Module pdci11v_mod
         DataLen = GetDataLength(dataString, AddrStart)
         ' Taken as a whole number without scaling; CInt rounds a fractional text to nearest with
         ' ties to even. The result is stored low byte first in 336–337.
-        MaxPmin = CInt(dataString.Substring(AddrStart, DataLen))
+        FieldValue = CInt(dataString.Substring(AddrStart, DataLen))
 
-        dataArray(336) = MaxPmin And &HFFS
-        dataArray(337) = (MaxPmin And &HFF00) >> 8
+        dataArray(336) = FieldValue And &HFFS
+        dataArray(337) = (FieldValue And &HFF00) >> 8
 
         ' 22. Таймаут подтверждения входа в HALT
         AddrStart = GetDataPosition(dataString, "19:", 0)
         DataLen = GetDataLength(dataString, AddrStart)
-        MaxPmin = CInt(dataString.Substring(AddrStart, DataLen))
+        FieldValue = CInt(dataString.Substring(AddrStart, DataLen))
 
-        dataArray(338) = MaxPmin And &HFFS
-        dataArray(339) = (MaxPmin And &HFF00) >> 8
+        dataArray(338) = FieldValue And &HFFS
+        dataArray(339) = (FieldValue And &HFF00) >> 8
 
         ' 23. Давление дутья
         For i = 0 To 7
@@ -322,8 +322,8 @@ Partial Module pdci11v_mod
         DataLen = GetDataLength(dataString, AddrStart)
         ' Multiplication binds tighter than And, so the value is first scaled by ten and then only
         ' its low 8 bits are kept. For example, 30 becomes 300, which is stored as 44.
-        MaxPmin = CDbl(dataString.Substring(AddrStart, DataLen)) * 10 And &HFFS
-        dataArray(393) = CByte(MaxPmin)
+        FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10 And &HFFS
+        dataArray(393) = CByte(FieldValue)
 
         ' 35.
         AddrStart = GetDataPosition(dataString, "26:", 0)
@@ -379,18 +379,18 @@ Partial Module pdci11v_mod
         ' 40.
         AddrStart = GetDataPosition(dataString, "2b:", 0)
         DataLen = GetDataLength(dataString, AddrStart)
-        MaxPmin = CInt(dataString.Substring(AddrStart, DataLen))
+        FieldValue = CInt(dataString.Substring(AddrStart, DataLen))
 
-        dataArray(405) = MaxPmin And &HFFS
-        dataArray(406) = (MaxPmin And &HFF00) >> 8
+        dataArray(405) = FieldValue And &HFFS
+        dataArray(406) = (FieldValue And &HFF00) >> 8
 
         ' 41.
         AddrStart = GetDataPosition(dataString, "2c:", 0)
         DataLen = GetDataLength(dataString, AddrStart)
-        MaxPmin = CInt(dataString.Substring(AddrStart, DataLen))
+        FieldValue = CInt(dataString.Substring(AddrStart, DataLen))
 
-        dataArray(407) = MaxPmin And &HFFS
-        dataArray(408) = (MaxPmin And &HFF00) >> 8
+        dataArray(407) = FieldValue And &HFFS
+        dataArray(408) = (FieldValue And &HFF00) >> 8
 
         ' 42.
         AddrStart = GetDataPosition(dataString, "2d:", 0)
