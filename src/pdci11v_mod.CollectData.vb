@@ -246,8 +246,8 @@ Partial Module pdci11v_mod
         ' Checkbox records are written as the text 0 or 1. The slot is set to 0 first and raised
         ' to 1 only when the box is checked, so an unchecked box never leaves an earlier value
         ' behind.
-        valor1 = CStr(0)
-        If Form1.TpsEnable.Checked Then valor1 = CStr(1)
+        valor1 = "0"
+        If Form1.TpsEnable.Checked Then valor1 = "1"
         avrDataString = avrDataString & "17: " & valor1 & " <enable TPS>" & vbCrLf
 
         ' The TPS close and open limits are sent as set. Nothing here checks how close relates to
@@ -339,16 +339,16 @@ Partial Module pdci11v_mod
         valor1 = CStr(Form1.ShiftKillTime.Value)                                    'kill time
         avrDataString = avrDataString & "21: " & valor1 & " <kill time>" & vbCrLf
 
-        valor1 = CStr(0)
-        If Form1.SmartShift.Checked Then valor1 = CStr(1)
+        valor1 = "0"
+        If Form1.SmartShift.Checked Then valor1 = "1"
         avrDataString = avrDataString & "22: " & valor1 & " <smart shift>" & vbCrLf
 
-        valor1 = CStr(0)
-        If Form1.TctMode.Checked Then valor1 = CStr(1)
+        valor1 = "0"
+        If Form1.TctMode.Checked Then valor1 = "1"
         avrDataString = avrDataString & "23: " & valor1 & " <TCT mode>" & vbCrLf
 
-        valor1 = CStr(0)
-        If Form1.IgnMapSw.Checked Then valor1 = CStr(1)
+        valor1 = "0"
+        If Form1.IgnMapSw.Checked Then valor1 = "1"
         avrDataString = avrDataString & "24: " & valor1 & " <ign sw>" & vbCrLf
 
         ' This is the same round trip as the static angle: the value is unchanged, and the decimal
@@ -371,14 +371,14 @@ Partial Module pdci11v_mod
         valor4 = CStr(Form1.PowerJet2OffTps.Value)
         avrDataString = avrDataString & "27: " & valor1 & " " & valor2 & " " & valor3 & " " & valor4 & " <power jet 2>" & vbCrLf
 
-        valor1 = CStr(0)
-        If Form1.DutySolenoidEnable.Checked Then valor1 = CStr(1)                       'shift light or duty sol
+        valor1 = "0"
+        If Form1.DutySolenoidEnable.Checked Then valor1 = "1"                       'shift light or duty sol
         ' Checked writes 1 and unchecked writes 0. As the comment beside the test notes, this flag
         ' selects between the shift light and the duty solenoid output.
         avrDataString = avrDataString & "28: " & valor1 & " <solenoid output type>" & vbCrLf
 
-        valor1 = CStr(0)
-        If Form1.HighLevelStop.Checked Then valor1 = CStr(1)                            'interrupter high/low level
+        valor1 = "0"
+        If Form1.HighLevelStop.Checked Then valor1 = "1"                            'interrupter high/low level
         ' The stop switch level is sent as 1 when HighLevelStop is checked and 0 otherwise.
         avrDataString = avrDataString & "29: " & valor1 & " <stop sw mode>" & vbCrLf
 
@@ -398,8 +398,8 @@ Partial Module pdci11v_mod
         valor1 = CStr(Form1.PvDeviation.Value)                                          'pv deviation
         avrDataString = avrDataString & "2d: " & valor1 & " <pv deviation>" & vbCrLf
 
-        valor1 = CStr(0)
-        If Form1.PowerUpTest.Checked Then valor1 = CStr(1)                       '     process pv on power up
+        valor1 = "0"
+        If Form1.PowerUpTest.Checked Then valor1 = "1"                       '     process pv on power up
         avrDataString = avrDataString & "2e: " & valor1 & " <pv test>" & vbCrLf
 
         valor1 = CStr(Form1.PvMap1Points.Value)                                 'pv map points
@@ -525,12 +525,12 @@ Partial Module pdci11v_mod
         avrDataString = avrDataString & "39: " & valor1 & " " & valor2 & " " & valor3 & " " & valor4 & " " & valor5 & " " & valor6 & " " & valor7 _
         & " " & valor8 & " <pv rev #5>" & vbCrLf
         '___________________________________________________________________________________________________
-        valor1 = CStr(0)
-        If Form1.PvMapSw.Checked Then valor1 = CStr(1)                                      'PV map switch status
+        valor1 = "0"
+        If Form1.PvMapSw.Checked Then valor1 = "1"                                      'PV map switch status
         avrDataString = avrDataString & "3a: " & valor1 & " <pv sw>" & vbCrLf
 
-        valor1 = CStr(0)
-        If Form1.PowerJet1AdvancedMode.Checked Then valor1 = CStr(1)                        'Powerjet mode
+        valor1 = "0"
+        If Form1.PowerJet1AdvancedMode.Checked Then valor1 = "1"                        'Powerjet mode
         ' The TPS values and range tables for power jet 1 in records 3c to 43 are sent whether or
         ' not this mode box is checked.
         avrDataString = avrDataString & "3b: " & valor1 & " <power jet 1 mode>" & vbCrLf
@@ -568,46 +568,46 @@ Partial Module pdci11v_mod
         ' Records 41 to 43 hold six on/off flags per range, one more than the five rpm values in
         ' the matching range record. Each flag is reset to 0 before its test, so the output is
         ' always six 0/1 values separated by spaces.
-        valor1 = CStr(0)
-        If Form1.PowerJet1Range1Onoff1.Checked Then valor1 = CStr(1)                        'Powerjet on/off
-        valor2 = CStr(0)
-        If Form1.PowerJet1Range1Onoff2.Checked Then valor2 = CStr(1)
-        valor3 = CStr(0)
-        If Form1.PowerJet1Range1Onoff3.Checked Then valor3 = CStr(1)
-        valor4 = CStr(0)
-        If Form1.PowerJet1Range1Onoff4.Checked Then valor4 = CStr(1)
-        valor5 = CStr(0)
-        If Form1.PowerJet1Range1Onoff5.Checked Then valor5 = CStr(1)
-        valor6 = CStr(0)
-        If Form1.PowerJet1Range1Onoff6.Checked Then valor6 = CStr(1)
+        valor1 = "0"
+        If Form1.PowerJet1Range1Onoff1.Checked Then valor1 = "1"                        'Powerjet on/off
+        valor2 = "0"
+        If Form1.PowerJet1Range1Onoff2.Checked Then valor2 = "1"
+        valor3 = "0"
+        If Form1.PowerJet1Range1Onoff3.Checked Then valor3 = "1"
+        valor4 = "0"
+        If Form1.PowerJet1Range1Onoff4.Checked Then valor4 = "1"
+        valor5 = "0"
+        If Form1.PowerJet1Range1Onoff5.Checked Then valor5 = "1"
+        valor6 = "0"
+        If Form1.PowerJet1Range1Onoff6.Checked Then valor6 = "1"
         avrDataString = avrDataString & "41: " & valor1 & " " & valor2 & " " & valor3 & " " & valor4 & " " & valor5 & " " & valor6 & " <pj 1 on/off range 1>" & vbCrLf
 
-        valor1 = CStr(0)
-        If Form1.PowerJet1Range2Onoff1.Checked Then valor1 = CStr(1)                        'Powerjet on/off
-        valor2 = CStr(0)
-        If Form1.PowerJet1Range2Onoff2.Checked Then valor2 = CStr(1)
-        valor3 = CStr(0)
-        If Form1.PowerJet1Range2Onoff3.Checked Then valor3 = CStr(1)
-        valor4 = CStr(0)
-        If Form1.PowerJet1Range2Onoff4.Checked Then valor4 = CStr(1)
-        valor5 = CStr(0)
-        If Form1.PowerJet1Range2Onoff5.Checked Then valor5 = CStr(1)
-        valor6 = CStr(0)
-        If Form1.PowerJet1Range2Onoff6.Checked Then valor6 = CStr(1)
+        valor1 = "0"
+        If Form1.PowerJet1Range2Onoff1.Checked Then valor1 = "1"                        'Powerjet on/off
+        valor2 = "0"
+        If Form1.PowerJet1Range2Onoff2.Checked Then valor2 = "1"
+        valor3 = "0"
+        If Form1.PowerJet1Range2Onoff3.Checked Then valor3 = "1"
+        valor4 = "0"
+        If Form1.PowerJet1Range2Onoff4.Checked Then valor4 = "1"
+        valor5 = "0"
+        If Form1.PowerJet1Range2Onoff5.Checked Then valor5 = "1"
+        valor6 = "0"
+        If Form1.PowerJet1Range2Onoff6.Checked Then valor6 = "1"
         avrDataString = avrDataString & "42: " & valor1 & " " & valor2 & " " & valor3 & " " & valor4 & " " & valor5 & " " & valor6 & " <pj 1 on/off range 2>" & vbCrLf
 
-        valor1 = CStr(0)
-        If Form1.PowerJet1Range3Onoff1.Checked Then valor1 = CStr(1)                        'Powerjet on/off
-        valor2 = CStr(0)
-        If Form1.PowerJet1Range3Onoff2.Checked Then valor2 = CStr(1)
-        valor3 = CStr(0)
-        If Form1.PowerJet1Range3Onoff3.Checked Then valor3 = CStr(1)
-        valor4 = CStr(0)
-        If Form1.PowerJet1Range3Onoff4.Checked Then valor4 = CStr(1)
-        valor5 = CStr(0)
-        If Form1.PowerJet1Range3Onoff5.Checked Then valor5 = CStr(1)
-        valor6 = CStr(0)
-        If Form1.PowerJet1Range3Onoff6.Checked Then valor6 = CStr(1)
+        valor1 = "0"
+        If Form1.PowerJet1Range3Onoff1.Checked Then valor1 = "1"                        'Powerjet on/off
+        valor2 = "0"
+        If Form1.PowerJet1Range3Onoff2.Checked Then valor2 = "1"
+        valor3 = "0"
+        If Form1.PowerJet1Range3Onoff3.Checked Then valor3 = "1"
+        valor4 = "0"
+        If Form1.PowerJet1Range3Onoff4.Checked Then valor4 = "1"
+        valor5 = "0"
+        If Form1.PowerJet1Range3Onoff5.Checked Then valor5 = "1"
+        valor6 = "0"
+        If Form1.PowerJet1Range3Onoff6.Checked Then valor6 = "1"
         ' This is the last record. The text ends with its vbCrLf, and no separate end marker
         ' follows.
         avrDataString = avrDataString & "43: " & valor1 & " " & valor2 & " " & valor3 & " " & valor4 & " " & valor5 & " " & valor6 & " <pj 1 on/off range 3>" & vbCrLf

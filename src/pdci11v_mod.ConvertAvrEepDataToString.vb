@@ -486,15 +486,14 @@ Partial Module pdci11v_mod
         txt1 = ConvertStrToDec(StringIn.Substring(1022, 2))
         RetString = RetString & "3a: " & txt1 & " <pv sw>" & vbCrLf
 
-        ' CInt rounds to the nearest whole number, with ties to even, if the signed result has a
-        ' fraction, so items 3b to 3d print without decimals.
-        txt1 = CInt(ConvertStrToSignedDec(StringIn.Substring(1024, 2)))
+        ' Items 3b to 3d are signed bytes, so &HFB prints as -5.
+        txt1 = ConvertStrToSignedDec(StringIn.Substring(1024, 2))
         RetString = RetString & "3b: " & txt1 & " <power jet 1 mode>" & vbCrLf
 
-        txt1 = CInt(ConvertStrToSignedDec(StringIn.Substring(1026, 2)))
+        txt1 = ConvertStrToSignedDec(StringIn.Substring(1026, 2))
         RetString = RetString & "3c: " & txt1 & " <power jet 1 tps 1>" & vbCrLf
 
-        txt1 = CInt(ConvertStrToSignedDec(StringIn.Substring(1028, 2)))
+        txt1 = ConvertStrToSignedDec(StringIn.Substring(1028, 2))
         RetString = RetString & "3d: " & txt1 & " <power jet 1 tps 2>" & vbCrLf
 
         ' Five fields with the text "00" suffix. Items 3e to 40 put two spaces before the label,

@@ -27,11 +27,11 @@ Partial Module pdci11v_mod
         ' Integer, with ties going to the even neighbour. For example, 12.34 gives 123 and 12.25
         ' gives 122. CDbl reads the text with the current culture's decimal separator.
         FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
-        dataArray(2) = CByte(FieldValue And &HFFS)
+        dataArray(2) = FieldValue And &HFFS
         ' Stored low byte first. For example, 300.0 becomes 3000 (&H0BB8), so byte 2 gets &HB8 and
         ' byte 3 gets &H0B. Bits above 15 are dropped, so only results from 0 to 65535 survive
         ' intact.
-        dataArray(3) = CByte((FieldValue And &HFF00) >> 8)
+        dataArray(3) = (FieldValue And &HFF00) >> 8
 
         ' Макс. время охлаждения
         AddrStart = GetDataPosition(dataString, "06:", 0)
@@ -323,7 +323,7 @@ Partial Module pdci11v_mod
         ' Multiplication binds tighter than And, so the value is first scaled by ten and then only
         ' its low 8 bits are kept. For example, 30 becomes 300, which is stored as 44.
         FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10 And &HFFS
-        dataArray(393) = CByte(FieldValue)
+        dataArray(393) = FieldValue
 
         ' 35.
         AddrStart = GetDataPosition(dataString, "26:", 0)
