@@ -20,8 +20,7 @@ Partial Module pdci11v_mod
         RetString = "00: " & vbCrLf
         ' Items 01 to 04 come from module values, not from StringIn, so they must be set before
         ' this call or they will not match the dump being listed.
-        txt1 = AvrDeviceVerTxt
-        RetString = RetString & "01: " & txt1 & " <device ver>" & vbCrLf
+        RetString = RetString & "01: " & AvrDeviceVerTxt & " <device ver>" & vbCrLf
 
         RetString = RetString & "02: " & AvrBootVer & " <boot ver>" & vbCrLf
         RetString = RetString & "03: " & AvrSoftwareVer & " <software ver>" & vbCrLf

@@ -9,8 +9,7 @@ Partial Module pdci11v_mod
     ''' </summary>
     Sub ShowDataString()
 
-        ' dataString is assigned before each use, so its starting value of Nothing is never read.
-        Dim dataString As String = Nothing
+        Dim dataString As String
         Dim dataValue As UInteger
         Dim dataPosition As UInteger
 
