@@ -27,7 +27,7 @@ Partial Module pdci11v_mod
         ' Integer, with ties going to the even neighbour. For example, 12.34 gives 123 and 12.25
         ' gives 122. CDbl reads the text with the current culture's decimal separator.
         FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
-        dataArray(2) = FieldValue And &HFFS
+        dataArray(2) = FieldValue And &HFF
         ' Stored low byte first. For example, 300.0 becomes 3000 (&H0BB8), so byte 2 gets &HB8 and
         ' byte 3 gets &H0B. Bits above 15 are dropped, so only results from 0 to 65535 survive
         ' intact.
@@ -62,8 +62,8 @@ Partial Module pdci11v_mod
         For i = 0 To 11
             ' These twelve words are not read from the file. Each is filled with the fixed pair
             ' &HAA, &H00, which is the value 170 stored low byte first.
-            dataArray(8 + (2 * i)) = &HAAS
-            dataArray(9 + (2 * i)) = &H0S
+            dataArray(8 + (2 * i)) = &HAA
+            dataArray(9 + (2 * i)) = &H0
         Next
 
         ' 2. Фактические значения d:
@@ -76,7 +76,7 @@ Partial Module pdci11v_mod
 
             ' Every 12-word block is 24 bytes long, which is why the block bases step through 8,
             ' 32, 56, 80 and so on up to 200, ending at 223.
-            dataArray(32 + (2 * i)) = FieldValue And &HFFS
+            dataArray(32 + (2 * i)) = FieldValue And &HFF
             dataArray(33 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
@@ -86,14 +86,14 @@ Partial Module pdci11v_mod
             DataLen = GetDataLength(dataString, AddrStart)
             FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
-            dataArray(56 + (2 * i)) = FieldValue And &HFFS
+            dataArray(56 + (2 * i)) = FieldValue And &HFF
             dataArray(57 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
         ' 4. Фактические значения g:
         For i = 0 To 11
-            dataArray(80 + (2 * i)) = &HAAS
-            dataArray(81 + (2 * i)) = &H0S
+            dataArray(80 + (2 * i)) = &HAA
+            dataArray(81 + (2 * i)) = &H0
         Next
 
         ' 5. Фактические значения j:
@@ -102,7 +102,7 @@ Partial Module pdci11v_mod
             DataLen = GetDataLength(dataString, AddrStart)
             FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
-            dataArray(104 + (2 * i)) = FieldValue And &HFFS
+            dataArray(104 + (2 * i)) = FieldValue And &HFF
             dataArray(105 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
@@ -112,14 +112,14 @@ Partial Module pdci11v_mod
             DataLen = GetDataLength(dataString, AddrStart)
             FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
-            dataArray(128 + (2 * i)) = FieldValue And &HFFS
+            dataArray(128 + (2 * i)) = FieldValue And &HFF
             dataArray(129 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
         ' 7. Фактические значения l:
         For i = 0 To 11
-            dataArray(152 + (2 * i)) = &HAAS
-            dataArray(153 + (2 * i)) = &H0S
+            dataArray(152 + (2 * i)) = &HAA
+            dataArray(153 + (2 * i)) = &H0
         Next
 
         ' 8. Sensor pre-high
@@ -128,7 +128,7 @@ Partial Module pdci11v_mod
             DataLen = GetDataLength(dataString, AddrStart)
             FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
-            dataArray(176 + (2 * i)) = FieldValue And &HFFS
+            dataArray(176 + (2 * i)) = FieldValue And &HFF
             dataArray(177 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
@@ -138,7 +138,7 @@ Partial Module pdci11v_mod
             DataLen = GetDataLength(dataString, AddrStart)
             FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10
 
-            dataArray(200 + (2 * i)) = FieldValue And &HFFS
+            dataArray(200 + (2 * i)) = FieldValue And &HFF
             dataArray(201 + (2 * i)) = (FieldValue And &HFF00) >> 8
         Next
 
@@ -233,7 +233,7 @@ Partial Module pdci11v_mod
         ' ties to even. The result is stored low byte first in 336–337.
         FieldValue = CInt(dataString.Substring(AddrStart, DataLen))
 
-        dataArray(336) = FieldValue And &HFFS
+        dataArray(336) = FieldValue And &HFF
         dataArray(337) = (FieldValue And &HFF00) >> 8
 
         ' 22. Таймаут подтверждения входа в HALT
@@ -241,7 +241,7 @@ Partial Module pdci11v_mod
         DataLen = GetDataLength(dataString, AddrStart)
         FieldValue = CInt(dataString.Substring(AddrStart, DataLen))
 
-        dataArray(338) = FieldValue And &HFFS
+        dataArray(338) = FieldValue And &HFF
         dataArray(339) = (FieldValue And &HFF00) >> 8
 
         ' 23. Давление дутья
@@ -322,7 +322,7 @@ Partial Module pdci11v_mod
         DataLen = GetDataLength(dataString, AddrStart)
         ' Multiplication binds tighter than And, so the value is first scaled by ten and then only
         ' its low 8 bits are kept. For example, 30 becomes 300, which is stored as 44.
-        FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10 And &HFFS
+        FieldValue = CDbl(dataString.Substring(AddrStart, DataLen)) * 10 And &HFF
         dataArray(393) = FieldValue
 
         ' 35.
@@ -381,7 +381,7 @@ Partial Module pdci11v_mod
         DataLen = GetDataLength(dataString, AddrStart)
         FieldValue = CInt(dataString.Substring(AddrStart, DataLen))
 
-        dataArray(405) = FieldValue And &HFFS
+        dataArray(405) = FieldValue And &HFF
         dataArray(406) = (FieldValue And &HFF00) >> 8
 
         ' 41.
@@ -389,7 +389,7 @@ Partial Module pdci11v_mod
         DataLen = GetDataLength(dataString, AddrStart)
         FieldValue = CInt(dataString.Substring(AddrStart, DataLen))
 
-        dataArray(407) = FieldValue And &HFFS
+        dataArray(407) = FieldValue And &HFF
         dataArray(408) = (FieldValue And &HFF00) >> 8
 
         ' 42.
@@ -412,10 +412,10 @@ Partial Module pdci11v_mod
         Next
 
         ' 45.
-        dataArray(424) = &H0S
+        dataArray(424) = &H0
         ' 46.
         For i = 0 To 6
-            dataArray(417 + i) = &H64S
+            dataArray(417 + i) = &H64
         Next
 
         ' 47.
